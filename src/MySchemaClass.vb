@@ -27,6 +27,7 @@ Class MySchemaClass
         Console.WriteLine("{0} element(s) found.", schema.SchemaTypes.Count.ToString())
         ' gather the names of each complex type specified in the source schema
         Dim sItem As XmlSchemaObject
+        Dim found As Boolean = False
         ' SchemaTypes holds only global named types and is filled by Compile, so this loop must
         ' stay after compilation.
         For Each sItem In schema.SchemaTypes.Values
@@ -34,10 +35,12 @@ Class MySchemaClass
                 Dim sType As XmlSchemaComplexType
                 sType = CType(sItem, XmlSchemaComplexType)
                 Console.WriteLine("{0} -- {1}", sType.Name, sItem.ToString())
-            Else
-                Console.WriteLine("No complex types found")
+                found = True
             End If
         Next sItem
+        If Not found Then
+            Console.WriteLine("No complex types found")
+        End If
         ' close the XmlTextReader
         reader.Close()
     End Sub 'ListComplexTypes

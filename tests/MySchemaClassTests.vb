@@ -18,8 +18,10 @@ Public Class MySchemaClassTests
         Dim output As String = Run(Xs & "<xs:complexType name=""A""/><xs:complexType name=""B""/>" &
             "<xs:simpleType name=""C""><xs:restriction base=""xs:string""/></xs:simpleType></xs:schema>")
         Assert.Equal({"3 element(s) found.", "A -- System.Xml.Schema.XmlSchemaComplexType",
-            "B -- System.Xml.Schema.XmlSchemaComplexType", "No complex types found", ""},
-            output.Split(Environment.NewLine))
+            "B -- System.Xml.Schema.XmlSchemaComplexType", ""}, output.Split(Environment.NewLine))
+        output = Run(Xs & "<xs:simpleType name=""C""><xs:restriction base=""xs:string""/></xs:simpleType>" &
+            "<xs:simpleType name=""D""><xs:restriction base=""xs:string""/></xs:simpleType></xs:schema>")
+        Assert.Equal({"2 element(s) found.", "No complex types found", ""}, output.Split(Environment.NewLine))
     End Sub
 
     <Theory>
