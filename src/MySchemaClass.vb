@@ -32,9 +32,7 @@ Class MySchemaClass
         ' stay after compilation.
         For Each sItem In schema.SchemaTypes.Values
             If TypeOf sItem Is XmlSchemaComplexType Then
-                Dim sType As XmlSchemaComplexType
-                sType = CType(sItem, XmlSchemaComplexType)
-                Console.WriteLine("{0} -- {1}", sType.Name, sItem.ToString())
+                Console.WriteLine("{0} -- {1}", CType(sItem, XmlSchemaComplexType).Name, sItem.ToString())
                 found = True
             End If
         Next sItem
